@@ -27,14 +27,14 @@ Public Class IconBrowser
                     Dim bigloc As Integer = -1
                     'find closest matching size
                     For n As Integer = 0 To GroupIcon.Items.Count - 1
-                        ' An exact size match sets big to 0, so no other size can win later; among
-                        ' exact matches the deepest colour above 4-bit wins.
+                        ' The first exact size match is taken at any depth and sets big to 0, so no
+                        ' other size can win later; among exact matches the deepest colour wins.
                         If GroupIcon.Items(n).IconSize = ListView1.LargeImageList.ImageSize Then
-                            big = 0
-                            If GroupIcon.Items(n).ColorDepth > bitdepth Then
+                            If big <> 0 OrElse GroupIcon.Items(n).ColorDepth > bitdepth Then
                                 bitdepth = GroupIcon.Items(n).ColorDepth
                                 bigloc = n
                             End If
+                            big = 0
                         Else
                             ' Distance is the width difference plus the height difference: 48×48
                             ' and 16×16 both score 32 against 32×32, and the strict less-than
@@ -67,11 +67,11 @@ Public Class IconBrowser
                     'find closest matching size
                     For n As Integer = 0 To GroupIcon.Items.Count - 1
                         If GroupIcon.Items(n).IconSize = ListView1.LargeImageList.ImageSize Then
-                            big = 0
-                            If GroupIcon.Items(n).ColorDepth > bitdepth Then
+                            If big <> 0 OrElse GroupIcon.Items(n).ColorDepth > bitdepth Then
                                 bitdepth = GroupIcon.Items(n).ColorDepth
                                 bigloc = n
                             End If
+                            big = 0
                         Else
                             Dim diff As Integer = _
                             Math.Abs(GroupIcon.Items(n).IconSize.Width - ListView1.LargeImageList.ImageSize.Width) _
