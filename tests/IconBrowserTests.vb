@@ -42,7 +42,7 @@ Public Class IconBrowserTests
     End Sub
 
     <Fact>
-    Public Sub CountsNoFileWithoutGroupsAndSkipsAGroupWithoutItsImage()
+    Public Sub FindsNoIconsWithoutGroupsAndSkipsAGroupWithoutItsImage()
         Dim empty As String = IconFiles.Write(New Dictionary(Of ResourceName, IconFiles.Picture()))
         Dim browser As New IconBrowser With {.IconFile = empty}
         browser.Show()
