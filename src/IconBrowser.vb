@@ -19,6 +19,11 @@ Public Class IconBrowser
         Dim GroupIcon As vbAccelerator.Components.Win32.IconEx = Nothing
         ' A group that fails to load is skipped and not counted in i.
         For Each Ico As vbAccelerator.Components.Win32.GroupIconResource In icgLib
+            ' The previous group's image is in the image list by now, so its icons are released.
+            If GroupIcon IsNot Nothing Then
+                GroupIcon.Dispose()
+                GroupIcon = Nothing
+            End If
             Try
                 If Ico.IdIsNumeric = True Then
                     GroupIcon = New vbAccelerator.Components.Win32.IconEx(IconFile, Ico.Id)
@@ -129,8 +134,8 @@ Public Class IconBrowser
         End Try
 
         Try
-            ' For a named icon CInt throws, so neither field changes.
-            SelectedIconInt = CInt(ListView1.SelectedItems.Item(0).Text)
+            ' A named icon has no number, so SelectedIconInt is 0 for it.
+            Integer.TryParse(ListView1.SelectedItems.Item(0).Text, SelectedIconInt)
             SelectedIconImage = ImageList1.Images.Item(ListView1.SelectedItems(0).ImageKey)
         Catch ex As Exception
         End Try

@@ -28,11 +28,16 @@ Public Class IconBrowserTests
 
         browser.ListView1.SelectedItems.Clear()
         browser.ListView1.Items(2).Selected = True
+        Assert.Equal(9, browser.SelectedIconInt)
+        Assert.Equal(Color.Blue.ToArgb(), Centre(browser.SelectedIconImage))
+        ' A named group chosen after a numeric one hands back no number and its own image.
+        browser.ListView1.SelectedItems.Clear()
+        browser.ListView1.Items(0).Selected = True
         browser.UltraButton1.PerformClick()
         Assert.Equal(DialogResult.OK, browser.DialogResult)
         Assert.False(browser.Visible)
-        Assert.Equal(9, browser.SelectedIconInt)
-        Assert.Equal(Color.Blue.ToArgb(), Centre(browser.SelectedIconImage))
+        Assert.Equal(0, browser.SelectedIconInt)
+        Assert.Equal(Color.Teal.ToArgb(), Centre(browser.SelectedIconImage))
 
         Dim cancelled As New IconBrowser With {.IconFile = iconFile}
         cancelled.Show()
