@@ -19,7 +19,7 @@ Public Class IconBrowser
         Dim GroupIcon As vbAccelerator.Components.Win32.IconEx = Nothing
         ' A group that fails to load is skipped and not counted in i.
         For Each Ico As vbAccelerator.Components.Win32.GroupIconResource In icgLib
-            ' The previous group's image is in the image list by now, so its icons are released.
+            ' The previous group is done with (the image list holds its own copy), so its icons are released.
             If GroupIcon IsNot Nothing Then
                 GroupIcon.Dispose()
                 GroupIcon = Nothing
